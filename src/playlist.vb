@@ -32,6 +32,14 @@ Public Class playlist
             e.Effect = DragDropEffects.Copy
         End If
     End Sub
+    Private Sub lstP_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+        ' The dropped files and folders are added on t by a clsSongAdder, registered under its ID.
+        Dim Adder As New clsSongAdder(CType(e.Data.GetData(DataFormats.FileDrop), String()), Me)
+        ClassAddresses.Add(Adder, Adder.ID)
+        AddingSongs = True
+        t = New Thread(AddressOf Adder.AddSongs)
+        t.Start()
+    End Sub
     Private Sub lstP2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstP2.DoubleClick
         If lstP2.SelectedIndex >= 0 Then
             '==-- set the current song
@@ -43,6 +51,9 @@ Public Class playlist
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
         End If
+    End Sub
+    Private Sub lstP2_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+        lstP_DragDrop(sender, e)
     End Sub
     Private Sub txtPSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPSearch.TextChanged
         DoSearch()
@@ -106,6 +117,12 @@ Public Class playlist
                 PlaySong(curSong.FileName)
             End If
         End If
+    End Sub
+
+    Private Sub SelectListItem()
+        ' Selects the item under the mouse in the visible list, or none where there is no item.
+        Dim List As ListBox = IIf(lstP2.Visible, lstP2, lstP)
+        List.SelectedIndex = List.IndexFromPoint(List.PointToClient(MousePosition))
     End Sub
 
     Private Sub lstP_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstP.MouseDown
