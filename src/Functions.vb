@@ -11,8 +11,8 @@ Module Functions
 #End Region
 #Region " Text Functions "
     Public Function RS(ByVal Text As String) As String
-        ' Removes the spaces, so a blank text equals Nothing.
-        Return Replace(Text, " ", "")
+        ' Removes the spaces, so a blank text equals Nothing, and lower-cases, so the search ignores case.
+        Return LCase(Replace(Text, " ", ""))
     End Function
     Public Function FixFile(ByRef FileName As String) As String
         ' Strips the characters a file name cannot hold.
