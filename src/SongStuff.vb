@@ -50,7 +50,7 @@ Module SongStuff
     End Function
     Public Function GetTitle(ByVal FileName As String) As String
         GetTitle = FileName
-        GetTitle = GetTitle.Substring(GetTitle.LastIndexOf("\") + 1)
+        GetTitle = GetTitle.Substring(GetTitle.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
         ' Names with no dot are returned without proper-casing or trimming.
         If GetTitle.Contains(".") = False Then Return GetTitle
         GetTitle = GetTitle.Remove(GetTitle.LastIndexOf("."))
@@ -65,7 +65,7 @@ Module SongStuff
     Public Function CheckSong(ByVal FileName As String) As Boolean
         Try
             FileName = FileName.ToLower()
-            If FileName.Contains("\incomplete\") Then Return False
+            If FileName.Contains(IO.Path.DirectorySeparatorChar & "incomplete" & IO.Path.DirectorySeparatorChar) Then Return False
             If FileName.EndsWith(".mp3") Or FileName.EndsWith(".wma") Then
                 Return True
             End If
@@ -142,7 +142,7 @@ Module SongStuff
     Public Function SavePlaylist(Optional ByVal FileName As String = "default") As Integer
         ' An empty name falls back to the last loaded playlist, else "default".
         If RS(FileName) = Nothing Then FileName = IIf(LastPlaylist <> Nothing, LastPlaylist, "default")
-        Dim NewFile As String = My.Application.Info.DirectoryPath & "\" & FixFile(FileName) & ".aml"
+        Dim NewFile As String = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & FixFile(FileName) & ".aml"
         If PlaylistExists(FileName) Then Kill(NewFile)
         Dim Writer As New IO.StreamWriter(NewFile), n As Integer, So As clsSongInfo
         For n = 1 To myPList.Count
@@ -170,10 +170,10 @@ Module SongStuff
         If DefaultPath Then
             If PlaylistExists(FileName) = False Then Return 0
             FixFile(FileName)
-            NewFile = My.Application.Info.DirectoryPath & "\" & FileName & ".aml"
+            NewFile = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & FileName & ".aml"
             LastPlaylist = FileName
         Else
-            NewFile = FileName.ToLower
+            NewFile = FileName
         End If
         Dim Reader As New IO.StreamReader(NewFile), SongLine As String = Nothing, L1, L2, L3, L4, L5 As String, Count As Integer
         While Not Reader.EndOfStream
@@ -245,7 +245,7 @@ Module SongStuff
         CountSongs()
     End Sub
     Public Function PlaylistExists(ByVal FileName As String) As Boolean
-        Dim NewFile As String = My.Application.Info.DirectoryPath & "\" & FixFile(FileName) & ".aml", PL As IO.FileInfo
+        Dim NewFile As String = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & FixFile(FileName) & ".aml", PL As IO.FileInfo
         PL = New IO.FileInfo(NewFile)
         ' Returns False when the file is absent.
         If PL.Exists Then Return True

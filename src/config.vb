@@ -16,6 +16,7 @@ Public Class config
         SongStuff.Chatsends.prefix = prefix.Text
         SongStuff.Chatsends.suffix = suffix.Text
         SongStuff.Chatsends.playing = playing.Text
+        SongStuff.trigger = trigger.Text
         ' The box reads "Disable Chatsends", so checked stores send = False.
         SongStuff.Chatsends.send = (chkCS.Checked = False)
         ' If neither option is checked, the mode falls through to "next".

@@ -156,7 +156,8 @@ Public Class playlist
     Private Sub chkPOnly_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPOnly.CheckedChanged
         ' CheckState gives 0 for Unchecked and 1 for Checked.
         PlayOnly = chkPOnly.CheckState
-        SaveSettings()
+        ' Only this setting is saved: LoadSettings sets the box before it has read the others.
+        SaveSetting("Aero", "Main", "PlayOnly", IIf(PlayOnly, "1", "0").ToString)
     End Sub
 
 #End Region
