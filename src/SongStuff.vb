@@ -128,7 +128,7 @@ Module SongStuff
         For X As Integer = 1 To myPList.Count
             Application.DoEvents()
             curSong = CType(myPList(X), clsSongInfo)
-            ' Only the entry text loses - _ . and :. Contains is case-sensitive.
+            ' Only the entry text loses - _ . and :. RS lower-cases both sides, so case is ignored.
             TempString = RS(IIf(PLDisplay = "id3", curSong.idEntry, curSong.Title))
             TempString = Replace(TempString, "-", "")
             TempString = Replace(TempString, "_", "")
