@@ -202,6 +202,18 @@ Public Class PlayerTests
     End Sub
 
     <Fact>
+    Public Sub APlaylistRecordThatLacksALineIsSkipped()
+        OnUI(Sub()
+                 IO.File.WriteAllLines(IO.Path.Combine(My.Application.Info.DirectoryPath, "damaged.aml"), {
+                     "<SONG>", "<DIR>/a.mp3</DIR>", "<ARTIST>A</ARTIST>", "<NAME>B</NAME>", "<TITLE>A - B</TITLE>", "</SONG>",
+                     "<SONG>", "<DIR>/C.mp3</DIR>", "<ARTIST>C</ARTIST>", "<NAME>D</NAME>", "<TITLE>C - D</TITLE>", "<LENGTH>1:00</LENGTH>", "</SONG>"})
+                 Assert.Equal(1, LoadPlaylist("damaged"))
+                 Assert.Equal({"C - D"}, Shown(playlist.lstP))
+                 Assert.True(myPList.Contains("/c.mp3"))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ConfigurationIsStoredAndComesBack()
         OnUI(Sub()
                  config.Show()
