@@ -83,9 +83,10 @@ Module SongStuff
         If myPList.Contains(FileName) = False Then Return False
         curSong = CType(myPList(FileName), clsSongInfo)
         Dim SCRS As Boolean
-        ' Clearing the URL stops playback, and SCRS moves on to another song only after the file
-        ' is out of the list.
-        If w.URL.ToLower = FileName Then w.URL = "" : SCRS = True
+        ' SCRS moves on to another song once the file is out of the list. The in-order mode goes
+        ' on from the current URL, so the URL is cleared, stopping playback, only where no other
+        ' song then starts.
+        If w.URL.ToLower = FileName Then SCRS = True
         If LastSong = FileName Then LastSong = Nothing
         Dim SongX As String = IIf(PLDisplay = "id3", curSong.idEntry, curSong.Title)
         ' The first list item whose text equals the display text is removed. The loop returns
@@ -99,7 +100,7 @@ Module SongStuff
                 myPList.Remove(FileName)
                 If playlist.lstP2.Visible Then playlist.DoSearch()
                 CountSongs()
-                If SCRS Then NextSong()
+                If SCRS Then NextSong() : If w.URL.ToLower = FileName Then w.URL = ""
                 Return True
             End If
         Next
@@ -240,6 +241,7 @@ Module SongStuff
         w.URL = ""
         myPList.Clear()
         curSong = Nothing
+        LastSong = Nothing
         playlist.lstP.Items.Clear()
         playlist.lstP2.Items.Clear()
         CountSongs()
@@ -406,6 +408,8 @@ Module SongStuff
                 PStuff.Add(curSong.FileName)
             Next
         End If
+        ' With no search results there is nothing to play.
+        If PStuff.Count = 0 Then Exit Sub
         Select Case PlayMode
             Case "random" : PlaySong(PStuff(CInt(Ran(PStuff.Count, 1))).ToString)
             Case "next"

@@ -10,6 +10,7 @@ Imports Microsoft.VisualBasic.ControlChars
 Public Class playlist
 
     Private t As Thread
+    Private Searches As Integer ' searches begun, so one that typing has overtaken stops
 
     Public Sub New()
         InitializeComponent()
@@ -60,15 +61,20 @@ Public Class playlist
     End Sub
     Public Sub DoSearch()
         Dim PSColl As New Collection, i As Integer
+        Searches += 1
+        Dim Search As Integer = Searches
         ' In VB an empty string equals Nothing, so clearing the search box takes the Else branch
         ' and shows the full list again.
         If txtPSearch.Text <> Nothing Then
             lstP2.Items.Clear()
             lstP2.Visible = True
             FindSongs(txtPSearch.Text, PSColl)
+            ' A search begun during DoEvents has filled the list anew; this one stops.
+            If Search <> Searches Then Exit Sub
             ' Collection is 1-based, so the loop runs from 1 to Count.
             For i = 1 To PSColl.Count
                 Application.DoEvents()
+                If Search <> Searches Then Exit Sub
                 ' This overwrites the shared curSong, which holds the last match once the loop
                 ' ends.
                 curSong = myPList.Item(PSColl.Item(i))
@@ -94,8 +100,9 @@ Public Class playlist
         End If
     End Sub
     Private Sub playlist_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The form is hidden instead of closed, so the instance keeps its lists and search text
-        ' and can be shown again.
+        ' Closed by the user, the form is hidden instead, so the instance keeps its lists and
+        ' search text and can be shown again; the program's or Windows' end closes it.
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Me.Hide()
     End Sub
@@ -178,11 +185,13 @@ Public Class playlist
 #Region "Context & File Menu (handlers)"
 
     Private Sub RemoveSongToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveSongToolStripMenuItem.Click
-        ' This expects a selection in the visible list. MouseDown hides this item when there is
-        ' none.
+        ' MouseDown hides this item when nothing is selected, but a menu opened by keyboard
+        ' shows it as last set.
         If lstP2.Visible = False Then
+            If lstP.SelectedIndex < 0 Then Exit Sub
             RemoveSong(lstP.Items(lstP.SelectedIndex).ToString)
         Else
+            If lstP2.SelectedIndex < 0 Then Exit Sub
             RemoveSong(lstP2.Items(lstP2.SelectedIndex).ToString)
         End If
     End Sub

@@ -111,6 +111,10 @@ Public Class PlayerTests
                      main.cmdNext.PerformClick()
                      Assert.Equal(Song("track01.mp3").FileName, w.URL)
                  Next
+                 ' No result: the song plays on.
+                 playlist.txtPSearch.Text = "no such song"
+                 main.cmdNext.PerformClick()
+                 Assert.Equal(Song("track01.mp3").FileName, w.URL)
              End Sub)
     End Sub
 
@@ -132,6 +136,11 @@ Public Class PlayerTests
                  playlist.txtPSearch.Text = "foo bar"
                  Assert.True(playlist.lstP2.Visible)
                  Assert.Equal({"Foo - Bar"}, Shown(playlist.lstP2))
+                 Assert.Equal("1", playlist.lblPNum.Text)
+                 ' Typed on while "t" still fills the list: only the newer search shows.
+                 playlist.BeginInvoke(New MethodInvoker(Sub() playlist.txtPSearch.Text = "plain"))
+                 playlist.txtPSearch.Text = "t"
+                 Assert.Equal({"Plain Tune - No Tags"}, Shown(playlist.lstP2))
                  Assert.Equal("1", playlist.lblPNum.Text)
                  playlist.txtPSearch.Text = ""
                  Assert.False(playlist.lstP2.Visible)
@@ -161,6 +170,9 @@ Public Class PlayerTests
                  Assert.False(myPList.Contains(SongFile("track01.mp3").ToLower))
                  Assert.Equal("2", playlist.lblPNum.Text)
                  Assert.True(myPList.Contains(w.URL))
+                 ' The removed song's selection is gone, so a second Remove removes nothing.
+                 playlist.RemoveSongToolStripMenuItem.PerformClick()
+                 Assert.Equal("2", playlist.lblPNum.Text)
              End Sub)
     End Sub
 
@@ -169,11 +181,29 @@ Public Class PlayerTests
         OnUI(Sub()
                  Drop(Music)
                  main.cmdPlay.PerformClick()
+                 PlaySong(Song("Sub", "Third.wma").FileName)
                  playlist.ClearPlaylistToolStripMenuItem.PerformClick()
                  Assert.Equal(0, myPList.Count)
                  Assert.Empty(playlist.lstP.Items)
                  Assert.Equal("", w.URL)
                  Assert.Equal("Aero ~ Amp Xero [songs: 0]", main.tray.Text)
+                 ' The songs played before are gone with the rest.
+                 main.cmdPrevious.PerformClick()
+                 Assert.Equal("", w.URL)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingThePlaylistWindowHidesItTillTheProgramEnds()
+        OnUI(Sub()
+                 Drop(Music)
+                 playlist.Close()
+                 Assert.False(playlist.Visible)
+                 main.cmdPlaylist.PerformClick()
+                 Assert.Equal(3, playlist.lstP.Items.Count)
+                 Dim Shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+                 GetType(Form).GetMethod("OnFormClosing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(playlist, New Object() {Shutdown})
+                 Assert.False(Shutdown.Cancel)
              End Sub)
     End Sub
 
